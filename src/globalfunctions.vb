@@ -86,7 +86,7 @@ Module globalfunctions
                 Case "%"
                     If Not i > lr - 2 Then
                         a = Mid(txt, i + 1, 2)
-                        URLDecode = URLDecode & Chr$("&H" & a)
+                        URLDecode = URLDecode & Chr("&H" & a)
                         i = i + 2
                     Else
                         URLDecode = URLDecode & Mid$(txt, i, 1)

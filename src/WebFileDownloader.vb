@@ -94,6 +94,7 @@ Public Class WebFileDownloader
     ''this sub will download the file in X k chunks to allow the 
     ''amount downloaded to be shown to the user 
     Private Sub DL_Thread()
+        Try
 
         Dim fs As System.IO.FileStream = Nothing
 
@@ -169,6 +170,9 @@ Public Class WebFileDownloader
         fs.Close()
 
         RaiseEvent FileDownloadComplete()
+        Catch ex As Exception
+            RaiseEvent FileDownloadFailed(ex)
+        End Try
     End Sub
 
     ''' <summary>

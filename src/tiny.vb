@@ -129,6 +129,7 @@ Partial Public Class tiny
                 ReleaseCapture()
                 SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
             End If
+            ResizeForm(resizeDir)
         End If
     End Sub
 
@@ -396,7 +397,7 @@ Partial Public Class tiny
         End If
 
         'rename the file
-        My.Computer.FileSystem.CopyFile(strMP3File, SaveFileDialog.FileName, FileIO.UIOption.AllDialogs)
+        My.Computer.FileSystem.CopyFile(strMP3File, SaveFileDialog.FileName)
         'delete the temp files now that the MP3 has been copied
         My.Computer.FileSystem.DeleteFile(strMP3File)
         My.Computer.FileSystem.DeleteFile(strTMPFLVFILE)
@@ -467,6 +468,7 @@ ErrorHandle:
         End If
 
         GetPromo()
+        CheckLicenseAsync()
     End Sub
     Private Sub GetPromo()
         wbPromo.DownloadStringAsync(New Uri("http://www.songsaver.example/promo"))
@@ -748,7 +750,7 @@ ErrorHandle:
         System.Diagnostics.Process.Start("http://www.songsaver.example/" & "emailshare.php?t=" & URLEncode(txtURL.Text, True))
     End Sub
 
-    Private Sub lnkMyspace_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lnkMyspace_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkMyspace.LinkClicked
         If glbTitle = "" Then
             glbTitle = "Tiny Youtube Converter"
         End If

@@ -3,9 +3,6 @@
 ' www.songsaver.example, and the vendor's licence, install and uninstall addresses. It answers as
 ' an HTTP proxy on a loopback port (the start command sets http_proxy), printing one line a request.
 ' Usage: mono WebServer.exe PORT VIDEOFOLDER
-Imports System.IO
-Imports System.Net
-Imports System.Text
 
 Module WebServer
     Private port As String

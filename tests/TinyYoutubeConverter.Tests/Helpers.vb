@@ -1,6 +1,3 @@
-Imports System.Text
-Imports System.Threading
-
 ' The tests share Mono's registry (HKCU\Software\TYC) and the program's default forms: one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -25,7 +22,7 @@ Public Class LoopbackServer
         ' A proxied request names another host, so the prefix takes any.
         listener.Prefixes.Add("http://*:" & port & "/")
         listener.Start()
-        Dim loopThread As New Thread(AddressOf Serve)
+        Dim loopThread As New Threading.Thread(AddressOf Serve)
         loopThread.IsBackground = True
         loopThread.Start()
     End Sub
@@ -71,7 +68,7 @@ Public Module UI
         Do Until done()
             If Now > until Then Return False
             Application.DoEvents()
-            Thread.Sleep(10)
+            Threading.Thread.Sleep(10)
         Loop
         Return True
     End Function

@@ -1,5 +1,3 @@
-Imports System.Threading
-
 Public Class WebFileDownloaderTests
 
     Private ReadOnly content As String = New String("x"c, 2500) & "end"
@@ -34,7 +32,7 @@ Public Class WebFileDownloaderTests
             Dim downloader As New WebFileDownloader
             Dim sizes As New List(Of Long)
             Dim progress As New List(Of Long)
-            Dim done As New ManualResetEvent(False)
+            Dim done As New Threading.ManualResetEvent(False)
             AddHandler downloader.FileDownloadSizeObtained, Sub(size) sizes.Add(size)
             AddHandler downloader.AmountDownloadedChanged, Sub(amount) progress.Add(amount)
             AddHandler downloader.FileDownloadComplete, Sub() done.Set()

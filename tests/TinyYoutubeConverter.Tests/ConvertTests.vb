@@ -16,7 +16,7 @@ Public Class ConvertTests
         server = New LoopbackServer(Function(r)
                                         If r.Url.AbsolutePath = "/fmt5" Then Return video
                                         If r.QueryString("v") <> "song" Then Return "<html><title>YouTube - Broadcast Yourself.</title></html>"
-                                        Dim map As String = "34|" & server.Address & "/fmt34," & "5|" & server.Address & "/fmt5"
+                                        Dim map As String = "34|" & server.Address & "/fmt34,5|" & server.Address & "/fmt5"
                                         Return "<html><head><title>YouTube- My  song</title></head><script>var a = {""fmt_url_map"": """ & Uri.EscapeDataString(map) & """};</script></html>"
                                     End Function)
         Return server

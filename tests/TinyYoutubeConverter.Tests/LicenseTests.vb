@@ -15,7 +15,6 @@ Public Class LicenseTests
                     Assert.Empty(server.RequestsTo("/license/"))
                 End Using
 
-                TycKey()
                 RegisterSoftware("user name", "secret")
                 Dim wait As String = Nothing
                 Using form As New tiny

@@ -307,7 +307,7 @@ Partial Public Class tiny
             ' This Assign A Random number to string,  
             Dim rand As New Random
             rndNum = rand.Next(100000, 999999).ToString()
-            strTMPFLVFILE = Application.LocalUserAppDataPath & "\temp" & rndNum & ".dat"
+            strTMPFLVFILE = Application.LocalUserAppDataPath & Path.DirectorySeparatorChar & "temp" & rndNum & ".dat"
 
             lblLoading.Show()
             lblLoading.Text = "Checking Link..."
@@ -347,7 +347,7 @@ Partial Public Class tiny
 
         lblLoading.Hide()
         If ret = System.Windows.Forms.DialogResult.OK Then
-            glbTitle = SaveFileDialog.FileName.Substring(InStrRev(SaveFileDialog.FileName, "\"))
+            glbTitle = SaveFileDialog.FileName.Substring(InStrRev(SaveFileDialog.FileName, Path.DirectorySeparatorChar))
             glbTitle = glbTitle.Replace(".mp3", "")
             Text = glbTitle
             DownloadFLV(glbUrl, strTMPFLVFILE)
@@ -367,7 +367,7 @@ Partial Public Class tiny
 
     Private Sub DoConvertBG()
         On Error GoTo ErrorHandle
-        Dim strMP3File As String = Application.LocalUserAppDataPath & "\temp" & rndNum & ".mp3"
+        Dim strMP3File As String = Application.LocalUserAppDataPath & Path.DirectorySeparatorChar & "temp" & rndNum & ".mp3"
 
         If My.Computer.FileSystem.FileExists(strMP3File) Then
             My.Computer.FileSystem.DeleteFile(strMP3File)

@@ -94,9 +94,10 @@ Public Class WebFileDownloader
     ''this sub will download the file in X k chunks to allow the 
     ''amount downloaded to be shown to the user 
     Private Sub DL_Thread()
+        Dim fs As System.IO.FileStream = Nothing
+        Dim strmResponse As System.IO.Stream = Nothing
         Try
 
-        Dim fs As System.IO.FileStream = Nothing
 
         ''we'll use this to show the currently downloading file
         mCurrentFile = GetFileName(URL)
@@ -115,7 +116,6 @@ Public Class WebFileDownloader
         Dim WebReq As System.Net.WebRequest
         Dim WebResp As System.Net.WebResponse
         Dim lCntr, lTotal, lSize As Long
-        Dim strmResponse As System.IO.Stream
 
         WebReq = System.Net.WebRequest.Create(URL)
         WebResp = WebReq.GetResponse()
@@ -152,12 +152,12 @@ Public Class WebFileDownloader
 
             lTotal += lCntr
 
-            ' If more bytes arrive than the server announced, progress stays at 100 since lSize
-            ' equals ContentLength.
-            If (WebResp.ContentLength < lTotal) Then
+            ' Once all the bytes the server announced have arrived (or more, or it announced none),
+            ' progress stays at 100.
+            If (WebResp.ContentLength <= lTotal) Then
                 ''DEAL WITH IT
 
-                RaiseEvent AmountDownloadedChanged(CInt((100 * WebResp.ContentLength) / lSize))
+                RaiseEvent AmountDownloadedChanged(100)
             Else
                 ' Example: 500 of 2000 bytes gives CInt(100 * 500 / 2000) = 25.
                 RaiseEvent AmountDownloadedChanged(CInt((100 * lTotal) / lSize))
@@ -170,8 +170,14 @@ Public Class WebFileDownloader
         fs.Close()
 
         RaiseEvent FileDownloadComplete()
+        Catch ex As Threading.ThreadAbortException
+            ' StopDownload ended the thread; that is no failure.
         Catch ex As Exception
             RaiseEvent FileDownloadFailed(ex)
+        Finally
+            ' Also reached when StopDownload aborts the thread, so the file is never left open.
+            If strmResponse IsNot Nothing Then strmResponse.Close()
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Sub
 

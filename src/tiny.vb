@@ -25,6 +25,8 @@ Partial Public Class tiny
     Private bgGetFLV = New Threading.Thread(AddressOf bgGetFLV_Thread)
 
     Public Delegate Sub DoConvertBGEvent(ByVal condition As Boolean)
+    ' Err belongs to the thread that converts, so its text is kept here for the UI thread.
+    Private strConvertError As String = ""
 
     Public Delegate Sub bgGetFLVEvent(ByVal condition As Boolean, ByVal strPath As String)
     Public Delegate Sub WDL_AmountDownloadedChanged(ByVal iNewProgress As Long)
@@ -183,7 +185,12 @@ Partial Public Class tiny
     Private Sub bgGetFLV_Thread()
 
         Dim wbGetFLV As New WebClient
-        Dim strWebPage As String = wbGetFLV.DownloadString(glbUrl)
+        Dim strWebPage As String = ""
+        ' A page that can't be read (no address, no server) has no map either: a bad link.
+        Try
+            strWebPage = wbGetFLV.DownloadString(glbUrl)
+        Catch ex As Exception
+        End Try
         Dim strFLVURL As String
         Dim strTitle As String = strWebPage
 
@@ -403,6 +410,7 @@ Partial Public Class tiny
         My.Computer.FileSystem.DeleteFile(strTMPFLVFILE)
 ErrorHandle:
         If Err.Number > 0 Then
+            strConvertError = Err.Description
             Dim d As New DoConvertBGEvent(AddressOf DoConvertBGEvent_Sub)
             Invoke(d, False)
         Else
@@ -420,7 +428,7 @@ ErrorHandle:
 
 
             Else
-                RaiseError(New String() {Err.Description})
+                RaiseError(New String() {strConvertError})
                 lblLoading.Text = "This video can't be converted to MP3 :("
 
             End If
@@ -447,7 +455,8 @@ ErrorHandle:
 
         Dim timer1 As New System.Timers.Timer
         timer1.AutoReset = False
-        timer1.Interval = intSeconds
+        timer1.Interval = intSeconds * 1000
+        timer1.Start()
         Do While timer1.Enabled
             Application.DoEvents()
         Loop
@@ -624,14 +633,21 @@ ErrorHandle:
 
         'This Is the Graphics Objects that allow us paint Stuff to the screen (or print)
 
-        gfx.DrawImage(My.Resources.titlebar, 1, 1, Me.Width - 1, My.Resources.titlebar.Height)
+        ' Each read of a resource makes a new bitmap: read each once, and free both after.
+        Dim titlebar As Bitmap = My.Resources.titlebar
+        Dim rainbow As Bitmap = My.Resources.rainbow
 
-        gfx.DrawImage(My.Resources.rainbow, Me.Width - My.Resources.rainbow.Width - 1, My.Resources.titlebar.Height + 1, Convert.ToSingle(My.Resources.rainbow.Width), Convert.ToSingle(My.Resources.rainbow.Height))
+        gfx.DrawImage(titlebar, 1, 1, Me.Width - 1, titlebar.Height)
 
-        gfx.DrawLine(New Pen(Color.Gray, 1), 0, 0, Me.Width - 1, 0)
-        gfx.DrawLine(New Pen(Color.Gray, 1), 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
-        gfx.DrawLine(New Pen(Color.Gray, 1), 0, 0, 0, Me.Height - 1)
-        gfx.DrawLine(New Pen(Color.Gray, 1), Me.Width - 1, 0, Me.Width - 1, Me.Height - 1)
+        gfx.DrawImage(rainbow, Me.Width - rainbow.Width - 1, titlebar.Height + 1, Convert.ToSingle(rainbow.Width), Convert.ToSingle(rainbow.Height))
+
+        gfx.DrawLine(Pens.Gray, 0, 0, Me.Width - 1, 0)
+        gfx.DrawLine(Pens.Gray, 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+        gfx.DrawLine(Pens.Gray, 0, 0, 0, Me.Height - 1)
+        gfx.DrawLine(Pens.Gray, Me.Width - 1, 0, Me.Width - 1, Me.Height - 1)
+
+        titlebar.Dispose()
+        rainbow.Dispose()
 
     End Sub
 

@@ -66,6 +66,9 @@ Public Class ConvertTests
                 Assert.Equal("Bad youtube link", form.lblLoading.Text)
                 Assert.Null(suggested)
             End Using
+            Using form As tiny = SaveAsMp3("no link here", target)
+                Assert.Equal("Bad youtube link", form.lblLoading.Text)
+            End Using
             Using form As tiny = SaveAsMp3(server.Address & "/watch?v=song", target)
                 Assert.Equal("Download failed :(", form.lblLoading.Text)
                 Assert.True(form.txtURL.Enabled)

@@ -3,7 +3,7 @@ Public Class WebFileDownloaderTests
     Private ReadOnly content As String = New String("x"c, 2500) & "end"
 
     Private Function Serve() As LoopbackServer
-        Return New LoopbackServer(Function(r) If(r.Url.AbsolutePath = "/files/song.flv", content, Nothing))
+        Return New LoopbackServer(Function(r) If(r.Url.AbsolutePath = "/files/song.flv", content, If(r.Url.AbsolutePath = "/files/empty.flv", "", Nothing)))
     End Function
 
     <Fact>
@@ -45,6 +45,42 @@ Public Class WebFileDownloaderTests
             Assert.Equal(progress.OrderBy(Function(p) p), progress)
             Assert.Equal(100L, progress.Last())
             Assert.Equal(content, File.ReadAllText(target))
+
+            ' A length of zero is a whole file too, not a failure.
+            done.Reset()
+            downloader.DownloadFileWithProgress(server.Address & "/files/empty.flv", target)
+            Assert.True(done.WaitOne(20000))
+            Assert.Equal(0L, New FileInfo(target).Length)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StopDownloadClosesTheFile()
+        Using server As LoopbackServer = Serve()
+            Dim downloader As New WebFileDownloader
+            Dim failure As Exception = Nothing
+            Dim started As New Threading.ManualResetEvent(False)
+            AddHandler downloader.FileDownloadFailed, Sub(ex) failure = ex
+            AddHandler downloader.AmountDownloadedChanged, Sub(amount)
+                                                               started.Set()
+                                                               Threading.Thread.Sleep(Threading.Timeout.Infinite)
+                                                           End Sub
+            Dim target As String = Path.GetTempFileName()
+
+            downloader.DownloadFileWithProgress(server.Address & "/files/song.flv", target)
+            Assert.True(started.WaitOne(20000))
+            downloader.StopDownload()
+
+            ' Opening the file alone works once the download thread has let go of it.
+            Assert.True(Pump(Function()
+                                 Try
+                                     File.Open(target, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+                                     Return True
+                                 Catch ex As IOException
+                                     Return False
+                                 End Try
+                             End Function, 5))
+            Assert.Null(failure)
         End Using
     End Sub
 

@@ -25,16 +25,16 @@ Module globalfunctions
 
 
     ' StrUntil truncates the text before the phrase given and then changes the variable to the first part of it
-    Public Function StrUntil(ByRef Text As String, ByVal StartAfter As String) As Boolean
-        Dim FoundStartAfter As Integer
+    Public Function StrUntil(ByRef Text As String, ByVal EndBefore As String) As Boolean
+        Dim FoundEndBefore As Integer
 
 
-        FoundStartAfter = InStr(Text, StartAfter)
+        FoundEndBefore = InStr(Text, EndBefore)
 
 
-        If FoundStartAfter > 0 Then
+        If FoundEndBefore > 0 Then
             StrUntil = True
-            Text = Mid(Text, 1, FoundStartAfter - 1)
+            Text = Mid(Text, 1, FoundEndBefore - 1)
         Else
             StrUntil = False
         End If

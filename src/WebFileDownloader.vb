@@ -5,7 +5,7 @@ Imports System.Net
 ''' </summary>
 Public Class WebFileDownloader
 
-    ''Events Declaration (section 7)
+    ''Events Declaration
     Public Event AmountDownloadedChanged(ByVal iNewProgress As Long)
     Public Event FileDownloadSizeObtained(ByVal iFileSize As Long)
     ''end events declaration

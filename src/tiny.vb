@@ -125,7 +125,7 @@ Partial Public Class tiny
         My.Computer.FileSystem.DeleteDirectory(Application.LocalUserAppDataPath, FileIO.DeleteDirectoryOption.DeleteAllContents)
     End Sub
 
-    Private Sub frmMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub tiny_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If e.Button = MouseButtons.Left Then
             If e.Y < intTopBlueBarHeight Then
                 ReleaseCapture()
@@ -148,7 +148,6 @@ Partial Public Class tiny
     End Function
 
     Public Function UniqueChars(ByVal OrigString As String) As String
-        Dim MyStr As String
         Dim strTemp As String
         Dim intCnt As Integer
         Dim Pos As Integer
@@ -167,8 +166,7 @@ Partial Public Class tiny
             End If
             Pos = intCnt
         Next
-        MyStr = strTemp
-        UniqueChars = MyStr
+        UniqueChars = strTemp
     End Function
 
     Private Sub bgGetFLVEvent_Sub(ByVal condition As Boolean, ByVal strPath As String)
@@ -563,7 +561,7 @@ ErrorHandle:
         btnX.Image = My.Resources.x1
     End Sub
 
-    Private Sub Label1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblTitle.MouseDown
+    Private Sub lblTitle_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblTitle.MouseDown
         ReleaseCapture()
         SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
@@ -573,7 +571,7 @@ ErrorHandle:
         SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
 
-    Private Sub lnkBuy_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkPromo.LinkClicked
+    Private Sub lnkPromo_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkPromo.LinkClicked
         If strPromoLink <> "" Then
             If strPromoLink.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or strPromoLink.StartsWith("https://", StringComparison.OrdinalIgnoreCase) Then
                 System.Diagnostics.Process.Start(strPromoLink)
@@ -581,7 +579,7 @@ ErrorHandle:
         End If
     End Sub
 
-    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTitle.Click
+    Private Sub lblTitle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTitle.Click
 
     End Sub
 
@@ -639,7 +637,7 @@ ErrorHandle:
 
         gfx.DrawImage(titlebar, 1, 1, Me.Width - 1, titlebar.Height)
 
-        gfx.DrawImage(rainbow, Me.Width - rainbow.Width - 1, titlebar.Height + 1, Convert.ToSingle(rainbow.Width), Convert.ToSingle(rainbow.Height))
+        gfx.DrawImage(rainbow, Me.Width - rainbow.Width - 1, titlebar.Height + 1, rainbow.Width, rainbow.Height)
 
         gfx.DrawLine(Pens.Gray, 0, 0, Me.Width - 1, 0)
         gfx.DrawLine(Pens.Gray, 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
@@ -692,10 +690,8 @@ ErrorHandle:
 
     Private Sub tiny_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
 
-        Dim p As Point = e.Location
-
-        If p.X > Me.Width - BorderWidth And _
-           e.Location.Y > Me.Height - BorderWidth Then
+        If e.X > Me.Width - BorderWidth And _
+           e.Y > Me.Height - BorderWidth Then
             resizeDir = ResizeDirection.BottomRight
         Else
             resizeDir = ResizeDirection.None
@@ -750,7 +746,7 @@ ErrorHandle:
     End Sub
 
 
-    Private Sub facebook_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkFacebook.LinkClicked
+    Private Sub lnkFacebook_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkFacebook.LinkClicked
         System.Diagnostics.Process.Start("http://www.facebook.com/sharer.php?u=" & URLEncode("http://www.songsaver.example/share.php?t=" & txtURL.Text, True))
     End Sub
 
